@@ -110,34 +110,34 @@ Public Class Nota
                 krizky = True
             Case VyskaTonu.h
                 y -= 11
-            Case VyskaTonu.c2
+            Case VyskaTonu.sc
                 y += 10
-            Case VyskaTonu.cis2
+            Case VyskaTonu.scis
                 y += 10
                 krizky = True
-            Case VyskaTonu.d2
+            Case VyskaTonu.sd
                 y += 5
-            Case VyskaTonu.dis2
+            Case VyskaTonu.sdis
                 y += 5
                 krizky = True
-            Case VyskaTonu.e2
+            Case VyskaTonu.se
                 y += 0
-            Case VyskaTonu.f2
+            Case VyskaTonu.sf
                 y -= 5
-            Case VyskaTonu.fis2
+            Case VyskaTonu.sfis
                 y -= 5
                 krizky = True
-            Case VyskaTonu.g2
+            Case VyskaTonu.sg
                 y -= 10
-            Case VyskaTonu.gis2
+            Case VyskaTonu.sgis
                 y -= 10
                 krizky = True
-            Case VyskaTonu.a2
+            Case VyskaTonu.sa
                 y -= 14
-            Case VyskaTonu.ais2
+            Case VyskaTonu.sais
                 y -= 14
                 krizky = True
-            Case VyskaTonu.h2
+            Case VyskaTonu.sh
                 y -= 20
         End Select
 
