@@ -116,7 +116,7 @@ Public Class frmEditor
         xdok.XmlResolver = Nothing
         xdok.Load(filename)
         ' A missing skladba root or takt attribute fails here with a NullReferenceException.
-        Dim tak As String = xdok.SelectSingleNode("/skladba").Attributes.Item("takt").Value
+        Dim tak As String = xdok.SelectSingleNode("/skladba").Attributes.ItemOf("takt").Value
         If tak = "3/4" Then
             takt = 3
             miT3.Checked = True
@@ -134,11 +134,11 @@ Public Class frmEditor
         For Each xn As Xml.XmlNode In xdok.SelectSingleNode("/skladba").ChildNodes
             Select Case xn.Name
                 Case "nota"
-                    Dim delka As String = xn.Attributes.Item("delka").Value
-                    Dim vyska As String = xn.Attributes.Item("vyska").Value
+                    Dim delka As String = xn.Attributes.ItemOf("delka").Value
+                    Dim vyska As String = xn.Attributes.ItemOf("vyska").Value
                     radek.Add(New Nota(delka, vyska))
                 Case "pomlka"
-                    Dim delka As String = xn.Attributes.Item("delka").Value
+                    Dim delka As String = xn.Attributes.ItemOf("delka").Value
                     radek.Add(New Pomlka(delka))
                 Case Else
                     Throw New Exception("Notová značka daného typu není podporována!")
