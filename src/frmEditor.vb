@@ -249,6 +249,7 @@ Public Class frmEditor
                 cursorPos = radek.Count
             Case Keys.Space ' Mezerník (pomlka)
                 radek.Insert(cursorPos, New Pomlka(tato))
+                cursorPos += 1
             ' NumPad 1 to 4 set 4, 2, 1 and 0.5 beats: whole, half, quarter and eighth notes.
             Case Keys.NumPad1 ' 1
                 If cursorPos < radek.Count Then
