@@ -48,6 +48,12 @@ Public Class Pomlka
             tecka = True
         End If
 
+        ' The dot goes right of the rest, in the second space of the staff, before y takes the
+        ' image's own offset.
+        If tecka Then
+            g.FillEllipse(Brushes.Black, x + 18, y + 13, 5, 5)
+        End If
+
         ' Each rest image gets its own vertical offset, so rests sit on the staff.
         If delka = 0.5 Then
             img = My.Resources.pomlka_0

@@ -74,14 +74,14 @@ Public Class frmEditor
                     End If
                 ElseIf radek(No).GetType() Is GetType(Pomlka) Then
                     While tato + dlka >= takt
-                        tminX += Pomlka.Draw(e.Graphics, tminX, 50, radek(No).delka)
+                        tminX += Pomlka.Draw(e.Graphics, tminX, 50, takt - tato)
                         dlka -= (takt - tato)
                         tato = 0
                         .DrawLine(Pens.Black, tminX + 5, 50, tminX + 5, 90)
                         tminX += 30
                     End While
                     If dlka > 0 Then
-                        tminX += Pomlka.Draw(e.Graphics, tminX, 50, radek(No).delka)
+                        tminX += Pomlka.Draw(e.Graphics, tminX, 50, dlka)
                         tato += dlka
                     End If
                 End If
