@@ -41,8 +41,9 @@ Public Class frmEditor
                 tato += radek(No).delka
             Next
             ' This reduces the beats before the first visible element to an offset inside the
-            ' current bar. For example, with takt 4 and 9.5 beats, the offset is 1.5.
-            Do While tato > takt
+            ' current bar. For example, with takt 4 and 9.5 beats, the offset is 1.5, and with 8
+            ' beats it is 0.
+            Do While tato >= takt
                 tato -= takt
             Loop
             For No As Integer = HScrollBar1.Value To radek.Count - 1 Step 1

@@ -154,6 +154,17 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Sub Kresleni_OdrolovanyCelyTaktNezacinaTaktovouCarou()
+        Dim ed = NovyEditor()
+        ' Seven quarter notes scroll the first four, one whole bar, off the left edge; the last
+        ' three follow from x 0 without a bar line, and the marker is after them at x 150.
+        Klavesy(ed, Keys.C, Keys.C, Keys.C, Keys.C, Keys.C, Keys.C, Keys.C)
+        Dim bmp = Vykresli(ed)
+        Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(5, 55).ToArgb())
+        Assert.Equal(20, SirkaZnacky(bmp, 150))
+    End Sub
+
+    <Fact>
     Sub Ulozeni_ZapiseXmlSTeckouAOtevreSeStejne()
         Dim puvodni = Thread.CurrentThread.CurrentCulture
         Thread.CurrentThread.CurrentCulture = New CultureInfo("cs-CZ")
