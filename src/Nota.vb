@@ -217,6 +217,7 @@ Public Class Nota
         End If
 
         g.DrawImage(img, x, y, CInt(img.Width * 0.85), CInt(img.Height * 0.85))
+        img.Dispose()
 
         If krizky Then
             x += 13

@@ -71,6 +71,7 @@ Public Class Pomlka
 
 
         g.DrawImage(img, x, y, CInt(img.Width * 0.85), CInt(img.Height * 0.85))
+        img.Dispose()
 
         ' Matches the note width formula, so notes and rests of equal length take the same space.
         Return 10 + 40 * delka
