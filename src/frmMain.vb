@@ -25,6 +25,7 @@ Public Class frmMain
                 tmp.Text = IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
 
             Catch ex As Exception
+                tmp.Dispose()
                 MsgBox("Při načítání sobuoru došlo k chybě! Formát souboru je pravděpodobně neplatný!", MsgBoxStyle.Critical, "Notový editor")
             End Try
         End If
