@@ -74,10 +74,9 @@ Public Class Nota
         Dim img As Image
         Dim krizky As Boolean = False
         ' True up to h; those pitches use the nahoru images and put the dot below.
-        Dim ocasekVzdyDolu As Boolean = vyska <= VyskaTonu.h
+        Dim ocasekNahoru As Boolean = vyska <= VyskaTonu.h
         Dim tecka As Boolean = False
 
-        Dim yOrig As Integer = y
         ' Offsets from the top y. A sharp shares its natural's offset and only sets krizky.
         ' Pitches with no case keep y unchanged.
         Select Case vyska
@@ -148,7 +147,7 @@ Public Class Nota
 
         ' Image by length: 0.5 uses _0, 1 and 1.5 use _1, 2 and 3 use _2, 4 and 6 use _4. Only _4
         ' has a single form for both stem directions.
-        If ocasekVzdyDolu Then
+        If ocasekNahoru Then
             If krizky Then
                 If delka = 0.5 Then
                     img = My.Resources.nota_krizek_nahoru_0
@@ -198,7 +197,7 @@ Public Class Nota
         ' dot and ledger lines line up with the head.
         If krizky Then
             x -= 13
-            If ocasekVzdyDolu = False Then
+            If ocasekNahoru = False Then
                 y -= 9
             Else
                 y -= 1
@@ -206,10 +205,10 @@ Public Class Nota
         End If
 
         If delka >= 4 Then
-            If krizky And ocasekVzdyDolu Then
+            If krizky And ocasekNahoru Then
                 y -= 8
             End If
-            If ocasekVzdyDolu = False Then
+            If ocasekNahoru = False Then
                 y += 0
             Else
                 y += 27
@@ -221,7 +220,7 @@ Public Class Nota
 
         If krizky Then
             x += 13
-            If ocasekVzdyDolu = False Then
+            If ocasekNahoru = False Then
                 y += 9
             Else
                 y += 1
@@ -229,10 +228,10 @@ Public Class Nota
         End If
 
         If delka >= 4 Then
-            If krizky And ocasekVzdyDolu Then
+            If krizky And ocasekNahoru Then
                 y += 8
             End If
-            If ocasekVzdyDolu = False Then
+            If ocasekNahoru = False Then
                 y -= 0
             Else
                 y -= 27
@@ -240,7 +239,7 @@ Public Class Nota
         End If
 
         If tecka Then
-            If ocasekVzdyDolu = False Then
+            If ocasekNahoru = False Then
                 g.FillEllipse(Brushes.Black, x + 18, y - 3, 5, 5)
             Else
                 g.FillEllipse(Brushes.Black, x + 18, y + 27, 5, 5)
