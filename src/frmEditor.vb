@@ -18,80 +18,80 @@ Public Class frmEditor
         With e.Graphics()
             .Clear(Color.White)
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-            Dim tminX As Integer = 0
-            Dim tato As Single = 0
+            Dim x As Integer = 0
+            Dim dobyVTaktu As Single = 0
             If HScrollBar1.Value < 1 Then
-                .DrawImage(My.Resources.klic, tminX + 5, 24, 31, 84)
-                tminX += 40
+                .DrawImage(My.Resources.klic, x + 5, 24, 31, 84)
+                x += 40
             End If
             If HScrollBar1.Value < 2 Then
                 Select Case takt
                     Case 3
-                        .DrawImage(My.Resources.takt_3, tminX, 50, 16, 40)
+                        .DrawImage(My.Resources.takt_3, x, 50, 16, 40)
                     Case 4
-                        .DrawImage(My.Resources.takt_4, tminX, 50, 16, 40)
+                        .DrawImage(My.Resources.takt_4, x, 50, 16, 40)
                     Case 5
-                        .DrawImage(My.Resources.takt_5, tminX, 50, 16, 40)
+                        .DrawImage(My.Resources.takt_5, x, 50, 16, 40)
                 End Select
-                tminX += 35
+                x += 35
             End If
             ' This sums the lengths of the elements scrolled off the left edge, so the bar lines
             ' on screen stay where they would be without scrolling.
             For No As Integer = 0 To HScrollBar1.Value - 1 Step 1
-                tato += radek(No).delka
+                dobyVTaktu += radek(No).delka
             Next
             ' This reduces the beats before the first visible element to an offset inside the
             ' current bar. For example, with takt 4 and 9.5 beats, the offset is 1.5, and with 8
             ' beats it is 0.
-            Do While tato >= takt
-                tato -= takt
+            Do While dobyVTaktu >= takt
+                dobyVTaktu -= takt
             Loop
             For No As Integer = HScrollBar1.Value To radek.Count - 1 Step 1
-                Dim dlka As Single = radek(No).delka
-                Dim cX As Integer = tminX
+                Dim delka As Single = radek(No).delka
+                Dim cX As Integer = x
                 Dim vys As VyskaTonu
                 If radek(No).GetType() Is GetType(Nota) Then
                     vys = DirectCast(radek(No), Nota).vyska
                     Dim pocetnot As Integer = 0
-                    While tato + dlka >= takt
-                        tminX += Nota.Draw(e.Graphics, tminX, 50, vys, takt - tato, pocetnot)
-                        dlka -= (takt - tato)
-                        tato = 0
-                        .DrawLine(Pens.Black, tminX + 5, 50, tminX + 5, 90)
-                        tminX += 30
+                    While dobyVTaktu + delka >= takt
+                        x += Nota.Draw(e.Graphics, x, 50, vys, takt - dobyVTaktu, pocetnot)
+                        delka -= (takt - dobyVTaktu)
+                        dobyVTaktu = 0
+                        .DrawLine(Pens.Black, x + 5, 50, x + 5, 90)
+                        x += 30
                     End While
-                    If dlka > 0 Then
-                        tminX += Nota.Draw(e.Graphics, tminX, 50, vys, dlka, pocetnot)
-                        tato += dlka
+                    If delka > 0 Then
+                        x += Nota.Draw(e.Graphics, x, 50, vys, delka, pocetnot)
+                        dobyVTaktu += delka
                     End If
                     If pocetnot > 1 Then
                         ' The tie goes above the staff for the upper octave (12 to 23) and below
                         ' it otherwise. It is drawn only when pocetnot is above 1.
                         If vys > 11 Then
-                            .DrawArc(Pens.Black, cX, 10, tminX - cX - 20, 40, 180, 180)
+                            .DrawArc(Pens.Black, cX, 10, x - cX - 20, 40, 180, 180)
                         Else
-                            .DrawArc(Pens.Black, cX, 90, tminX - cX - 20, 40, 180, -180)
+                            .DrawArc(Pens.Black, cX, 90, x - cX - 20, 40, 180, -180)
                         End If
                     End If
                 ElseIf radek(No).GetType() Is GetType(Pomlka) Then
-                    While tato + dlka >= takt
-                        tminX += Pomlka.Draw(e.Graphics, tminX, 50, takt - tato)
-                        dlka -= (takt - tato)
-                        tato = 0
-                        .DrawLine(Pens.Black, tminX + 5, 50, tminX + 5, 90)
-                        tminX += 30
+                    While dobyVTaktu + delka >= takt
+                        x += Pomlka.Draw(e.Graphics, x, 50, takt - dobyVTaktu)
+                        delka -= (takt - dobyVTaktu)
+                        dobyVTaktu = 0
+                        .DrawLine(Pens.Black, x + 5, 50, x + 5, 90)
+                        x += 30
                     End While
-                    If dlka > 0 Then
-                        tminX += Pomlka.Draw(e.Graphics, tminX, 50, dlka)
-                        tato += dlka
+                    If delka > 0 Then
+                        x += Pomlka.Draw(e.Graphics, x, 50, delka)
+                        dobyVTaktu += delka
                     End If
                 End If
                 If No = cursorPos Then
-                    .FillRectangle(Brushes.Blue, cX, 110, tminX - cX, 5)
+                    .FillRectangle(Brushes.Blue, cX, 110, x - cX, 5)
                 End If
                 ' Drawing stops once past the visible width, so long pieces cost only what is on
                 ' screen.
-                If tminX > PictureBox1.ClientSize.Width Then
+                If x > PictureBox1.ClientSize.Width Then
                     Exit For
                 End If
             Next
@@ -99,7 +99,7 @@ Public Class frmEditor
             ' With the cursor after the last element, the marker is drawn after the last element
             ' drawn.
             If cursorPos = radek.Count Then
-                .FillRectangle(Brushes.Blue, tminX, 110, 20, 5)
+                .FillRectangle(Brushes.Blue, x, 110, 20, 5)
             End If
 
             ' The five staff lines sit at y 50 to 90, 10 apart. They are drawn last so they show
@@ -117,14 +117,14 @@ Public Class frmEditor
         xdok.XmlResolver = Nothing
         xdok.Load(filename)
         ' A missing skladba root or takt attribute fails here with a NullReferenceException.
-        Dim tak As String = xdok.SelectSingleNode("/skladba").Attributes.ItemOf("takt").Value
-        If tak = "3/4" Then
+        Dim taktText As String = xdok.SelectSingleNode("/skladba").Attributes.ItemOf("takt").Value
+        If taktText = "3/4" Then
             takt = 3
             miT3.Checked = True
-        ElseIf tak = "4/4" Then
+        ElseIf taktText = "4/4" Then
             takt = 4
             miT4.Checked = True
-        ElseIf tak = "5/4" Then
+        ElseIf taktText = "5/4" Then
             takt = 5
             miT5.Checked = True
         Else
@@ -179,30 +179,30 @@ Public Class frmEditor
     Private Sub KeyCatcher_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeyCatcher.KeyDown
         ' Static keeps the length for new notes and rests between key presses. It starts at 1 beat
         ' and changes only while the cursor is past the last element.
-        Static tato As Single = 1
+        Static novaDelka As Single = 1
         Select Case e.KeyCode
             Case Keys.C 'C
                 ' The pitch is the number of semitones above C. Shift adds 12 for the upper
                 ' octave. H is the note name used here for the step 11 semitones above C.
-                radek.Insert(cursorPos, New Nota(tato, 0 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, 0 + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.D 'D
-                radek.Insert(cursorPos, New Nota(tato, 2 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, 2 + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.E 'E
-                radek.Insert(cursorPos, New Nota(tato, 4 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, 4 + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.F 'F
-                radek.Insert(cursorPos, New Nota(tato, 5 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, 5 + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.G 'G
-                radek.Insert(cursorPos, New Nota(tato, 7 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, 7 + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.A 'A
-                radek.Insert(cursorPos, New Nota(tato, 9 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, 9 + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.H 'H
-                radek.Insert(cursorPos, New Nota(tato, 11 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, 11 + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.Delete 'Del
                 If cursorPos < radek.Count Then
@@ -218,15 +218,15 @@ Public Class frmEditor
                 If cursorPos < radek.Count AndAlso radek(cursorPos).delka > 0.5 Then
                     radek(cursorPos).SetDelka(radek(cursorPos).delka - 0.5)
                 End If
-                If cursorPos = radek.Count AndAlso tato > 0.5 Then
-                    tato -= 0.5
+                If cursorPos = radek.Count AndAlso novaDelka > 0.5 Then
+                    novaDelka -= 0.5
                 End If
             Case Keys.Add ' +
                 If cursorPos < radek.Count AndAlso radek(cursorPos).delka < 10 Then
                     radek(cursorPos).SetDelka(radek(cursorPos).delka + 0.5)
                 End If
-                If cursorPos = radek.Count AndAlso tato < 10 Then
-                    tato += 0.5
+                If cursorPos = radek.Count AndAlso novaDelka < 10 Then
+                    novaDelka += 0.5
                 End If
             Case Keys.Up '↑ 
                 If cursorPos < radek.Count AndAlso radek(cursorPos).GetType() Is GetType(Nota) AndAlso DirectCast(radek(cursorPos), Nota).vyska < 23 Then
@@ -249,7 +249,7 @@ Public Class frmEditor
             Case Keys.End 'End
                 cursorPos = radek.Count
             Case Keys.Space ' Mezerník (pomlka)
-                radek.Insert(cursorPos, New Pomlka(tato))
+                radek.Insert(cursorPos, New Pomlka(novaDelka))
                 cursorPos += 1
             ' NumPad 1 to 4 set 4, 2, 1 and 0.5 beats: whole, half, quarter and eighth notes.
             Case Keys.NumPad1 ' 1
@@ -257,28 +257,28 @@ Public Class frmEditor
                     radek(cursorPos).SetDelka(4)
                 End If
                 If cursorPos = radek.Count Then
-                    tato = 4
+                    novaDelka = 4
                 End If
             Case Keys.NumPad2 ' 2
                 If cursorPos < radek.Count Then
                     radek(cursorPos).SetDelka(2)
                 End If
                 If cursorPos = radek.Count Then
-                    tato = 2
+                    novaDelka = 2
                 End If
             Case Keys.NumPad3 '3
                 If cursorPos < radek.Count Then
                     radek(cursorPos).SetDelka(1)
                 End If
                 If cursorPos = radek.Count Then
-                    tato = 1
+                    novaDelka = 1
                 End If
             Case Keys.NumPad4 '4
                 If cursorPos < radek.Count Then
                     radek(cursorPos).SetDelka(0.5)
                 End If
                 If cursorPos = radek.Count Then
-                    tato = 0.5
+                    novaDelka = 0.5
                 End If
         End Select
         HScrollBar1.Maximum = Math.Max(radek.Count - 1, 0)
