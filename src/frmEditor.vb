@@ -67,7 +67,7 @@ Public Class frmEditor
                     If pocetnot > 1 Then
                         ' The tie goes above the staff for the upper octave (12 to 23) and below
                         ' it otherwise. It is drawn only when pocetnot is above 1.
-                        If vys > 11 Then
+                        If vys > VyskaTonu.h Then
                             .DrawArc(Pens.Black, cX, 10, x - cX - 20, 40, 180, 180)
                         Else
                             .DrawArc(Pens.Black, cX, 90, x - cX - 20, 40, 180, -180)
@@ -184,25 +184,25 @@ Public Class frmEditor
             Case Keys.C 'C
                 ' The pitch is the number of semitones above C. Shift adds 12 for the upper
                 ' octave. H is the note name used here for the step 11 semitones above C.
-                radek.Insert(cursorPos, New Nota(novaDelka, 0 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, VyskaTonu.c + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.D 'D
-                radek.Insert(cursorPos, New Nota(novaDelka, 2 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, VyskaTonu.d + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.E 'E
-                radek.Insert(cursorPos, New Nota(novaDelka, 4 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, VyskaTonu.e + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.F 'F
-                radek.Insert(cursorPos, New Nota(novaDelka, 5 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, VyskaTonu.f + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.G 'G
-                radek.Insert(cursorPos, New Nota(novaDelka, 7 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, VyskaTonu.g + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.A 'A
-                radek.Insert(cursorPos, New Nota(novaDelka, 9 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, VyskaTonu.a + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.H 'H
-                radek.Insert(cursorPos, New Nota(novaDelka, 11 + IIf(e.Shift, 12, 0)))
+                radek.Insert(cursorPos, New Nota(novaDelka, VyskaTonu.h + IIf(e.Shift, 12, 0)))
                 cursorPos += 1
             Case Keys.Delete 'Del
                 If cursorPos < radek.Count Then
@@ -229,11 +229,11 @@ Public Class frmEditor
                     novaDelka += 0.5
                 End If
             Case Keys.Up '↑ 
-                If cursorPos < radek.Count AndAlso radek(cursorPos).GetType() Is GetType(Nota) AndAlso DirectCast(radek(cursorPos), Nota).vyska < 23 Then
+                If cursorPos < radek.Count AndAlso radek(cursorPos).GetType() Is GetType(Nota) AndAlso DirectCast(radek(cursorPos), Nota).vyska < VyskaTonu.sh Then
                     DirectCast(radek(cursorPos), Nota).SetVyska(DirectCast(radek(cursorPos), Nota).vyska + 1)
                 End If
             Case Keys.Down '↓
-                If cursorPos < radek.Count AndAlso radek(cursorPos).GetType() Is GetType(Nota) AndAlso DirectCast(radek(cursorPos), Nota).vyska > 0 Then
+                If cursorPos < radek.Count AndAlso radek(cursorPos).GetType() Is GetType(Nota) AndAlso DirectCast(radek(cursorPos), Nota).vyska > VyskaTonu.c Then
                     DirectCast(radek(cursorPos), Nota).SetVyska(DirectCast(radek(cursorPos), Nota).vyska - 1)
                 End If
             Case Keys.Left '←
@@ -328,53 +328,53 @@ Public Class frmEditor
                 ' octave in lower case. "is" marks a sharp. This is the same 0 to 23 range the Up
                 ' and Down keys keep.
                 Select Case DirectCast(radek(i), Nota).vyska
-                    Case 0
+                    Case VyskaTonu.c
                         vyska = "C"
-                    Case 1
+                    Case VyskaTonu.cis
                         vyska = "Cis"
-                    Case 2
+                    Case VyskaTonu.d
                         vyska = "D"
-                    Case 3
+                    Case VyskaTonu.dis
                         vyska = "Dis"
-                    Case 4
+                    Case VyskaTonu.e
                         vyska = "E"
-                    Case 5
+                    Case VyskaTonu.f
                         vyska = "F"
-                    Case 6
+                    Case VyskaTonu.fis
                         vyska = "Fis"
-                    Case 7
+                    Case VyskaTonu.g
                         vyska = "G"
-                    Case 8
+                    Case VyskaTonu.gis
                         vyska = "Gis"
-                    Case 9
+                    Case VyskaTonu.a
                         vyska = "A"
-                    Case 10
+                    Case VyskaTonu.ais
                         vyska = "Ais"
-                    Case 11
+                    Case VyskaTonu.h
                         vyska = "H"
-                    Case 12
+                    Case VyskaTonu.sc
                         vyska = "c"
-                    Case 13
+                    Case VyskaTonu.scis
                         vyska = "cis"
-                    Case 14
+                    Case VyskaTonu.sd
                         vyska = "d"
-                    Case 15
+                    Case VyskaTonu.sdis
                         vyska = "dis"
-                    Case 16
+                    Case VyskaTonu.se
                         vyska = "e"
-                    Case 17
+                    Case VyskaTonu.sf
                         vyska = "f"
-                    Case 18
+                    Case VyskaTonu.sfis
                         vyska = "fis"
-                    Case 19
+                    Case VyskaTonu.sg
                         vyska = "g"
-                    Case 20
+                    Case VyskaTonu.sgis
                         vyska = "gis"
-                    Case 21
+                    Case VyskaTonu.sa
                         vyska = "a"
-                    Case 22
+                    Case VyskaTonu.sais
                         vyska = "ais"
-                    Case 23
+                    Case VyskaTonu.sh
                         vyska = "h"
                 End Select
                 x.WriteAttributeString("vyska", vyska)
