@@ -1,10 +1,10 @@
 Public Class frmMain
 
     ''' <summary>
-    ''' New score window: the Nota menu item only sets up a blank editor in this MDI shell, with the
+    ''' New score window: the Nová menu item only sets up a blank editor in this MDI shell, with the
     ''' 4 item checked and takt set to 4 so both agree.
     ''' </summary>
-    Private Sub NováToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NováToolStripMenuItem1.Click
+    Private Sub NováToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NováToolStripMenuItem1.Click
         Dim tmp As New frmEditor
         tmp.MdiParent = Me
         tmp.miT4.Checked = True
