@@ -6,8 +6,8 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The jobs, through frmMain and frmEditor as the program joins them. Keys reach the editor
-''' through its KeyCatcher, and modal windows are answered by a timer.
+''' What a user does, through frmMain and frmEditor as the program joins them. Keys reach the
+''' editor through its KeyCatcher, and modal windows are answered by a timer.
 ''' </summary>
 Public Class EditorTests
 

@@ -1,5 +1,6 @@
 ''' <summary>
-''' The rules the jobs rest on: lengths and pitches of Nota and Pomlka, and how a length is drawn.
+''' The rules that editing and drawing rest on: lengths and pitches of Nota and Pomlka, and how a
+''' length is drawn.
 ''' </summary>
 Public Class PravidlaTests
 
